@@ -168,6 +168,7 @@ Public Class Updater
 
     Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left And Me.WindowState <> FormWindowState.Maximized Then
+            ResizeForm(resizeDir)
         End If
     End Sub
 
