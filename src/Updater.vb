@@ -9,7 +9,9 @@ Public Class Updater
     Private Const BorderWidth As Integer = 6
 
     Private Sub Title_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles Title.Paint
-        e.Graphics.DrawString("Article Submitter Plus - Auto Updater", New Font("Segoe UI", 12, FontStyle.Regular), Brushes.DimGray, 10, 13)
+        Using titleFont As New Font("Segoe UI", 12, FontStyle.Regular)
+            e.Graphics.DrawString("Article Submitter Plus - Auto Updater", titleFont, Brushes.DimGray, 10, 13)
+        End Using
     End Sub
 
 #Region "Load"
