@@ -86,7 +86,7 @@ Public Class Updater
         LblUpdStatus.Text = "Applying Updates.. Please wait.."
         Refresh()
 
-        Dim InStream As ZipInputStream
+        Dim InStream As ZipInputStream = Nothing
         Dim OutFile As FileStream
         Dim Count As Integer = 1
 
@@ -138,6 +138,10 @@ Public Class Updater
                     End Try
                 End While
 
+            Catch ex As Exception
+                MsgBox("There was a problem while applying updates. Err: " & ex.Message)
+                Exit Sub
+            Finally
                 If InStream IsNot Nothing Then
                     InStream.Close()
                 End If
@@ -145,11 +149,6 @@ Public Class Updater
                 If OutFile IsNot Nothing Then
                     OutFile.Close()
                 End If
-
-
-            Catch ex As Exception
-                MsgBox("There was a problem while applying updates. Err: " & ex.Message)
-                Exit Sub
             End Try
 
             LblUpdStatus.Text = "Update Complete.. Trying to open the software.."

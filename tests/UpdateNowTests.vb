@@ -61,9 +61,6 @@ Public Class UpdateNowTests
         Assert.StartsWith("There was a problem while applying updates. Err: ", Assert.Single(messages))
         Assert.False(form.IsDisposed)
         form.Close()
-        ' This error path leaves Update.zip open until its stream is collected.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
     End Sub
 
     <Fact>
