@@ -134,7 +134,7 @@ Public Class Updater
                     Try
                         ZipEntry = InStream.GetNextEntry
                     Catch ex As Exception
-                        ZipEntry = Nothing
+                        Throw
                     End Try
                 End While
 

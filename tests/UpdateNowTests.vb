@@ -64,6 +64,28 @@ Public Class UpdateNowTests
     End Sub
 
     <Fact>
+    Public Sub UpdateNowReportsAPackageCutShort()
+        PublishPackage(New Dictionary(Of String, Byte()) From {
+            {"Package/first.txt", Encoding.UTF8.GetBytes("first")},
+            {"Package/second.txt", Encoding.UTF8.GetBytes("second")}})
+        Dim package As String = Path.Combine(ServerDir, "Update.zip")
+        Dim cut As Long
+        Using zip As New ZipFile(package)
+            cut = zip.GetEntry("Package/second.txt").Offset + 10
+        End Using
+        Using stream As FileStream = File.OpenWrite(package)
+            stream.SetLength(cut)
+        End Using
+        Dim form As Updater = ShowUpdater()
+
+        Dim messages As List(Of String) = Answering("OK", Sub() form.BtnUpdate.PerformClick())
+
+        Assert.StartsWith("There was a problem while applying updates. Err: ", Assert.Single(messages))
+        Assert.False(form.IsDisposed)
+        form.Close()
+    End Sub
+
+    <Fact>
     Public Sub UpdateNowReportsAMissingPackageAndUnpacksNothing()
         File.Delete(Path.Combine(ServerDir, "Update.zip"))
         File.Delete(Path.Combine(HomeDir, "Update.zip"))
