@@ -25,6 +25,17 @@ Public Class UpdateNowTests
         End Using
     End Sub
 
+    ' Clicks Update Now on a new window; the one message is the applying problem and the window stays open.
+    Private Shared Sub UpdateNowReportsAProblemApplyingUpdates()
+        Dim form As Updater = ShowUpdater()
+
+        Dim messages As List(Of String) = Answering("OK", Sub() form.BtnUpdate.PerformClick())
+
+        Assert.StartsWith("There was a problem while applying updates. Err: ", Assert.Single(messages))
+        Assert.False(form.IsDisposed)
+        form.Close()
+    End Sub
+
     <Fact>
     Public Sub UpdateNowUnpacksThePackageEndsSchedulerAndCloses()
         Dim data(30000) As Byte
@@ -53,14 +64,10 @@ Public Class UpdateNowTests
     Public Sub UpdateNowRefusesAnEntryOutsideTheProgramFolder()
         Dim outside As String = "outside-" & Guid.NewGuid().ToString("N") & ".txt"
         PublishPackage(New Dictionary(Of String, Byte()) From {{"../" & outside, Encoding.UTF8.GetBytes("escaped")}})
-        Dim form As Updater = ShowUpdater()
 
-        Dim messages As List(Of String) = Answering("OK", Sub() form.BtnUpdate.PerformClick())
+        UpdateNowReportsAProblemApplyingUpdates()
 
         Assert.False(File.Exists(Path.Combine(Path.GetDirectoryName(HomeDir), outside)))
-        Assert.StartsWith("There was a problem while applying updates. Err: ", Assert.Single(messages))
-        Assert.False(form.IsDisposed)
-        form.Close()
     End Sub
 
     <Fact>
@@ -76,13 +83,8 @@ Public Class UpdateNowTests
         Using stream As FileStream = File.OpenWrite(package)
             stream.SetLength(cut)
         End Using
-        Dim form As Updater = ShowUpdater()
 
-        Dim messages As List(Of String) = Answering("OK", Sub() form.BtnUpdate.PerformClick())
-
-        Assert.StartsWith("There was a problem while applying updates. Err: ", Assert.Single(messages))
-        Assert.False(form.IsDisposed)
-        form.Close()
+        UpdateNowReportsAProblemApplyingUpdates()
     End Sub
 
     <Fact>
