@@ -131,11 +131,7 @@ Public Class Updater
                         OutFile.Close()
                     End If
 
-                    Try
-                        ZipEntry = InStream.GetNextEntry
-                    Catch ex As Exception
-                        Throw
-                    End Try
+                    ZipEntry = InStream.GetNextEntry
                 End While
 
             Catch ex As Exception
